@@ -2,8 +2,8 @@ Imports System.IO.Ports
 Public Class frmGPS
 
     Private Sub frmGPS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The update thread sets control text directly, and this setting lets that run off the UI
-        ' thread.
+        ' The update thread reads the port box and sets and reads the button text directly, and this
+        ' setting lets that run off the UI thread.
         Control.CheckForIllegalCrossThreadCalls = False
         Dim myPort As String 'stores ports numbers as string
         Dim allPorts() As String 'place to store port count
@@ -24,12 +24,17 @@ Public Class frmGPS
             btn_Start.Text = "Updating"
             Dim t As New System.Threading.Thread( _
              New System.Threading.ThreadStart(AddressOf updategps))
+            t.IsBackground = True 'closing the window ends the program
             t.Start() 'start the update thread
         Else
             btn_Start.Text = "Update"
         End If
 
 
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Me.Close()
     End Sub
   Private Sub updategps()
         btn_Start.Text = "&Updating"
@@ -46,15 +51,18 @@ Public Class frmGPS
             Dim Buff As String = sPort.ReadLine
             Dim Parts As String()
             Parts = Split(Buff, ",")
+            Me.Invoke(Sub()
             If Microsoft.VisualBasic.Left(Parts(0), 1) = "$" Then
                 ' Removing the oldest entry before adding caps the list at 27 lines.
                 If listbox1.items.count >= 27 then listbox1.items.remove(listbox1.items(0))
                 listbox1.items.add(buff)
             end if
             If Microsoft.VisualBasic.Left(Parts(0), 6) = "$GPGLL" Then
-                ' In a GLL sentence, field 1 holds the latitude.
+                ' In a GLL sentence, field 1 holds the latitude and field 3 the longitude.
                 txt_Lat.Text = Parts(1)
+                txt_Long.Text = Parts(3)
             End If
+            End Sub)
             ' The loop ends only when the button text is exactly "Update", so the text doubles as
             ' the stop flag. ReadLine blocks, so a stop takes effect after the next line arrives.
             If btn_Start.Text = "Update" Then
