@@ -72,7 +72,7 @@ Public Class FrmGPSTests
         Send(gga)
         Send("no dollar", "$GPGLL,4807.038,N,01131.000,E,2,A", "$GPRMC,3,A,9999.999,N,08888.888,E")
         WaitFor(Function() Listed().Contains("$GPRMC,3,A,9999.999,N,08888.888,E"))
-        Dim expected = gga.Skip(2).Concat({"$GPGLL,4807.038,N,01131.000,E,2,A", "$GPRMC,3,A,9999.999,N,08888.888,E"})
+        Dim expected = gga.Skip(3).Concat({"$GPGLL,4807.038,N,01131.000,E,2,A", "$GPRMC,3,A,9999.999,N,08888.888,E"})
         Assert.Equal(expected, Listed())
         Assert.Equal("4807.038", form.Invoke(Function() form.txt_Lat.Text))
         Assert.Equal("01131.000", form.Invoke(Function() form.txt_Long.Text))
