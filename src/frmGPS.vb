@@ -2,9 +2,6 @@ Imports System.IO.Ports
 Public Class frmGPS
 
     Private Sub frmGPS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The update thread reads the port box and sets and reads the button text directly, and this
-        ' setting lets that run off the UI thread.
-        Control.CheckForIllegalCrossThreadCalls = False
         Dim myPort As String 'stores ports numbers as string
         Dim allPorts() As String 'place to store port count
         allPorts = SerialPort.GetPortNames() 'gets total number of ports on device
@@ -22,6 +19,7 @@ Public Class frmGPS
         If btn_Start.Text = "Update" Then
             'begin the update
             btn_Start.Text = "Updating"
+            If sPort.IsOpen Then Exit Sub 'an update still waiting for its next line goes on
             Dim t As New System.Threading.Thread( _
              New System.Threading.ThreadStart(AddressOf updategps))
             t.IsBackground = True 'closing the window ends the program
@@ -37,10 +35,13 @@ Public Class frmGPS
         Me.Close()
     End Sub
   Private Sub updategps()
-        btn_Start.Text = "&Updating"
+      Try
+        ' The controls belong to the UI thread, so this thread reaches them only through Invoke. A
+        ' stop pressed before this line runs stays.
+        Me.Invoke(Sub() If btn_Start.Text = "Updating" Then btn_Start.Text = "&Updating")
 
         If sPort.IsOpen = True Then sPort.Close() 'if port located on device is open then close it
-        sPort.PortName = cbPort.Text ' portname is the combo box value
+        sPort.PortName = Me.Invoke(Function() cbPort.Text) ' portname is the combo box value
         ' 4800 baud, 8 data bits, no parity and one stop bit are the NMEA 0183 serial settings.
         sPort.BaudRate = 4800 'baud rate to 4800
         sPort.Parity = Parity.None 'None parity
@@ -63,14 +64,25 @@ Public Class frmGPS
                 txt_Long.Text = Parts(3)
             End If
             End Sub)
-            ' The loop ends only when the button text is exactly "Update", so the text doubles as
-            ' the stop flag. ReadLine blocks, so a stop takes effect after the next line arrives.
-            If btn_Start.Text = "Update" Then
+            ' Short of an error, the loop ends only when the button text is exactly "Update", so the
+            ' text doubles as the stop flag. ReadLine blocks, so a stop takes effect after the next
+            ' line arrives.
+            If Me.Invoke(Function() btn_Start.Text) = "Update" Then
                 sPort.Close()
                 Threading.Thread.CurrentThread().Abort()
             End If
             Application.DoEvents()
         Loop
+      Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+        ' A port that fails to open or to read, or a window closed under the update, ends it with
+        ' the port closed. The error is shown while the window is there to show it.
+        sPort.Close()
+        If Not IsHandleCreated Then Exit Sub
+        Me.BeginInvoke(Sub()
+                           btn_Start.Text = "Update"
+                           MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                       End Sub)
+      End Try
     End Sub
 
  

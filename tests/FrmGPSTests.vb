@@ -50,8 +50,14 @@ Public Class FrmGPSTests
         WaitFor(Function() form.sPort.IsOpen)
     End Sub
 
-    Private Sub StopUpdate()
+    Private Sub PressAfterLastLine()
+        ' Lets the update thread finish with the line it listed and wait for the next one.
+        Threading.Thread.Sleep(200)
         form.Invoke(Sub() form.btn_Start.PerformClick())
+    End Sub
+
+    Private Sub StopUpdate()
+        PressAfterLastLine()
         Send("$GPGGA,last")
         WaitFor(Function() Not form.sPort.IsOpen)
     End Sub
@@ -92,12 +98,34 @@ Public Class FrmGPSTests
         StartUpdate()
         Send("$GPGGA,again")
         WaitFor(Function() Listed().Contains("$GPGGA,again"))
+        ' Pressed twice before the next line, the update that was waiting for it goes on alone.
+        PressAfterLastLine()
+        form.Invoke(Sub() form.btn_Start.PerformClick())
+        Send("$GPGGA,on")
+        WaitFor(Function() Listed().Contains("$GPGGA,on"))
+        Assert.Equal("Updating", form.Invoke(Function() form.btn_Start.Text))
         StopUpdate()
     End Sub
 
     <Fact>
-    Public Sub OkClosesTheWindow()
+    Public Sub UpdateOnMissingPortShowsTheErrorAndCanStartAgain()
+        form.Invoke(Sub() form.cbPort.Text = "/dev/ttyNONE")
+        form.Invoke(Sub() form.btn_Start.PerformClick())
+        WaitFor(Function() Application.OpenForms.Count = 2)
+        Dim box As Form = Application.OpenForms(1)
+        box.Invoke(Sub() box.Close())
+        WaitFor(Function() form.Invoke(Function() form.btn_Start.Text) = "Update")
+        form.Invoke(Sub() form.cbPort.Text = FeedPort)
+        StartUpdate()
+        StopUpdate()
+    End Sub
+
+    <Fact>
+    Public Sub OkClosesTheWindowWhileUpdating()
+        StartUpdate()
         form.Invoke(Sub() form.btnOK.PerformClick())
         WaitFor(Function() form.IsDisposed)
+        Send("$GPGGA,closed")
+        WaitFor(Function() Not form.sPort.IsOpen)
     End Sub
 End Class
